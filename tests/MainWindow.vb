@@ -1,0 +1,67 @@
+''' <summary>
+''' Drives Form_Main as a user does: shows it, finds its controls by name, presses its buttons and
+''' answers the dialogs and message boxes that a press opens. Dispose closes an open card.
+''' </summary>
+Public Class MainWindow
+    Implements IDisposable
+
+    Public ReadOnly Form As New Form_Main()
+    ''' <summary>The button that a dialog opened by Press is answered with.</summary>
+    Public DialogButton As String = "button_Ok"
+
+    Public Sub New()
+        Form.Show()
+    End Sub
+
+    Public Function Find(Of T As Control)(ByVal name As String) As T
+        Return CType(Form.Controls.Find(name, True)(0), T)
+    End Function
+
+    Public Function Items(ByVal name As String) As String()
+        Return Find(Of ListBox)(name).Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Presses a button of the main window. A dialog that opens gets fields, pairs of a text box's
+    ''' name and its text, and is answered with DialogButton; a message box is closed. Returns each
+    ''' message box as "caption: text", one a line.
+    ''' </summary>
+    Public Function Press(ByVal name As String, ByVal ParamArray fields() As String) As String
+        Dim shown As String = ""
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                    If f Is Form Or Not f.Modal Then Continue For
+                    ' Mono's message box keeps its text in this field.
+                    Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    If text IsNot Nothing Then
+                        shown &= f.Text & ": " & text.GetValue(f).ToString() & vbLf
+                        f.Close()
+                        Continue For
+                    End If
+                    For i As Integer = 0 To fields.Length - 2 Step 2
+                        f.Controls.Find(fields(i), True)(0).Text = fields(i + 1)
+                    Next
+                    CType(f.Controls.Find(DialogButton, True)(0), Button).PerformClick()
+                Next
+            End Sub
+        timer.Start()
+        Find(Of Button)(name).PerformClick()
+        timer.Dispose()
+        Return shown
+    End Function
+
+    ''' <summary>Opens card 0, initialises channel 0 through the dialog and selects it.</summary>
+    Public Sub OpenChannel()
+        Press("button_Open")
+        Press("button_Init")
+        Find(Of ListBox)("listBox_hChannel").SelectedIndex = 0
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Find(Of Button)("button_Close").Enabled Then Press("button_Close")
+        Form.Close()
+        Form.Dispose()
+    End Sub
+End Class
