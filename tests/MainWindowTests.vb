@@ -28,6 +28,17 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub ReadBoardInfoShowsEachLine()
+        Using w As New MainWindow()
+            w.Press("button_Open")
+            Dim box = w.Press("button_ReadBoardInfo")
+            Assert.StartsWith("BoardInfo:   ProdName:  PCI-5010-D" & vbCrLf & "  VendorID:  0x", box, StringComparison.Ordinal)
+            Assert.Contains(vbCrLf & "  SerialNum: SN00000000" & vbCrLf, box)
+            Assert.DoesNotContain(vbNullChar, box)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InitListsTheChannelAndUninitRemovesIt()
         Using w As New MainWindow()
             w.Press("button_Open")

@@ -113,9 +113,9 @@ Public Class Form_Main
 #Region "Property and function"
 
     Private Function BytesToString(ByVal buffer() As Byte, ByVal count As Integer) As String
-        ' Decodes every byte of buffer as ASCII and drops only the final character.
-        Dim s As String = System.Text.Encoding.ASCII.GetString(buffer)
-        Return s.Substring(0, s.Length - 1)
+        ' Decodes the first count bytes of buffer as ASCII and returns the text before the first NUL.
+        Dim s As String = System.Text.Encoding.ASCII.GetString(buffer, 0, count)
+        Return s.Split(vbNullChar)(0)
     End Function
 
     ReadOnly Property DevName() As String
