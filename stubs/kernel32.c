@@ -60,10 +60,11 @@ unsigned int GetPrivateProfileSectionA(const char *app, char *buf, unsigned int 
     char line[1024], *s;
     unsigned int n = 0, len;
     int in_section = 0;
-    FILE *f = open_ini(file);
+    FILE *f;
 
     if (size == 0)
         return 0;
+    f = open_ini(file);
     if (f) {
         while ((s = next_entry(f, app, line, sizeof line, &in_section)) != NULL) {
             len = strlen(s) + 1;
