@@ -23,32 +23,43 @@ Public Class MainWindow
 
     ''' <summary>
     ''' Presses a button of the main window. A dialog that opens gets fields, pairs of a text box's
-    ''' name and its text, and is answered with DialogButton; a message box is closed. Returns each
-    ''' message box as "caption: text", one a line.
+    ''' name and its text, and is answered with DialogButton, or with Cancel if it is still open
+    ''' after that; a message box is closed. Returns each message box as "caption: text", one a line.
     ''' </summary>
     Public Function Press(ByVal name As String, ByVal ParamArray fields() As String) As String
         Dim shown As String = ""
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
+        Dim answered As New List(Of Form)
+        Dim tick As EventHandler =
             Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                    If f Is Form Or Not f.Modal Then Continue For
-                    ' Mono's message box keeps its text in this field.
-                    Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                    If text IsNot Nothing Then
-                        shown &= f.Text & ": " & text.GetValue(f).ToString() & vbLf
-                        f.Close()
-                        Continue For
-                    End If
+                ' Only the topmost of the dialog and the message boxes it opens is answered.
+                Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o IsNot Form And o.Modal)
+                If f Is Nothing Then Return
+                ' Mono's message box keeps its text in this field.
+                Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                If text IsNot Nothing Then
+                    shown &= f.Text & ": " & text.GetValue(f).ToString() & vbLf
+                    f.Close()
+                ElseIf answered.Contains(f) Then
+                    CType(f.Controls.Find("button_Cancel", True)(0), Button).PerformClick()
+                Else
+                    answered.Add(f)
                     For i As Integer = 0 To fields.Length - 2 Step 2
                         f.Controls.Find(fields(i), True)(0).Text = fields(i + 1)
                     Next
                     CType(f.Controls.Find(DialogButton, True)(0), Button).PerformClick()
-                Next
+                End If
             End Sub
-        timer.Start()
+        ' A timer does not tick while its own Tick waits in a message box that a dialog's button
+        ' opened, so a second one closes that box.
+        Dim timers() As Timer = {New Timer With {.Interval = 50}, New Timer With {.Interval = 50}}
+        For Each t As Timer In timers
+            AddHandler t.Tick, tick
+            t.Start()
+        Next
         Find(Of Button)(name).PerformClick()
-        timer.Dispose()
+        For Each t As Timer In timers
+            t.Dispose()
+        Next
         Return shown
     End Function
 

@@ -12,6 +12,20 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub DeviceTypeWithNoChannelsListsNoChannelIndex()
+        Dim ini As String = IO.File.ReadAllText("ZDNMATest_cfg.ini")
+        IO.File.WriteAllText("ZDNMATest_cfg.ini", ini.Replace("Channels=2", "Channels=0"))
+        Try
+            Using w As New MainWindow()
+                Assert.True(w.Form.Visible)
+                Assert.Empty(w.Find(Of ComboBox)("comboBox_ChIndex").Items)
+            End Using
+        Finally
+            IO.File.WriteAllText("ZDNMATest_cfg.ini", ini)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OpenAndCloseSwitchTheControls()
         Using w As New MainWindow()
             w.Press("button_Open")
@@ -59,6 +73,8 @@ Public Class MainWindowTests
             w.OpenChannel()
             Dim before = w.Items("listBox_hChannel")
             Assert.Equal("Error: ZDNMA_Init: ERR_CHANNELOPENED" & vbLf, w.Press("button_Init"))
+            Assert.Equal(before, w.Items("listBox_hChannel"))
+            Assert.Equal("Error: Input string was not in a correct format." & vbLf, w.Press("button_Init", "textBox_MacId", "x"))
             Assert.Equal(before, w.Items("listBox_hChannel"))
             w.DialogButton = "button_Cancel"
             Assert.Equal("", w.Press("button_Init"))

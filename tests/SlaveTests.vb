@@ -82,6 +82,9 @@ Public Class SlaveTests
             Assert.Equal({"5"}, w.Items("listBox_Slave"))
             Assert.Equal("Error: ZDNMA_AddSlave: ERR_SLAVEEXIST" & vbLf, w.Press("button_AddSlave", "textBox_MacID", "5"))
             Assert.Equal({"5"}, w.Items("listBox_Slave"))
+            ' A field out of its type's range is refused in the dialog, which the helper then cancels.
+            Assert.StartsWith("Error: Value was either too large or too small", w.Press("button_AddSlave", "textBox_MacID", "6", "textBox_ScanType", "300"))
+            Assert.Equal({"5"}, w.Items("listBox_Slave"))
         End Using
     End Sub
 
@@ -99,6 +102,19 @@ Public Class SlaveTests
             w.Press("button_Online")
             Assert.Equal("", w.Press("button_ReadSlaveIo"))
             Assert.Equal("00 00 ", data.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IoAndRequestFieldsThatDoNotParseShowAnError()
+        Using w = WithSlave("textBox_MacID", "5")
+            w.Press("button_Online")
+            Const bad As String = "Error: Input string was not in a correct format." & vbLf
+            w.Find(Of TextBox)("textBox_IoArea").Text = ""
+            Assert.Equal(bad, w.Press("button_WriteSlaveIo"))
+            Assert.Equal(bad, w.Press("button_ReadSlaveIo"))
+            w.Find(Of TextBox)("textBox_Service").Text = "0G"
+            Assert.Equal(bad, w.Press("button_EmRequest"))
         End Using
     End Sub
 End Class

@@ -17,17 +17,22 @@ Public Class Form_InitCfg
     End Sub
 
     Private Sub button_Ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_Ok.Click
-        ' As in Form_SlaveConfig, text that does not parse as a UInt32 throws here and leaves the
-        ' dialog open.
-        InitCfg.dwMacId = UInt32.Parse(textBox_MacId.Text)
-        InitCfg.dwBaudRate = UInt32.Parse(textBox_BaudRate.Text)
-        InitCfg.dwInterScanDelay = UInt32.Parse(textBox_InterScanDelay.Text)
-        InitCfg.dwBackgroundPollRate = UInt32.Parse(textBox_BackgroundPollRate.Text)
-        InitCfg.dwGlobalEPR = UInt32.Parse(textBox_GlobalEPR.Text)
-        InitCfg.dwTxRetrycount = UInt32.Parse(textBox_TxRetrycount.Text)
-        InitCfg.dwADREnable = UInt32.Parse(textBox_ADREnable.Text)
-        InitCfg.dwAutoScanEnable = UInt32.Parse(textBox_AutoScanEnable.Text)
-        InitCfg.dwAutoScanFixedMappingSize = UInt32.Parse(textBox_AutoScanFixedMappingSize.Text)
+        ' As in Form_SlaveConfig, text that does not parse as a UInt32 shows the parse error and
+        ' leaves the dialog open.
+        Try
+            InitCfg.dwMacId = UInt32.Parse(textBox_MacId.Text)
+            InitCfg.dwBaudRate = UInt32.Parse(textBox_BaudRate.Text)
+            InitCfg.dwInterScanDelay = UInt32.Parse(textBox_InterScanDelay.Text)
+            InitCfg.dwBackgroundPollRate = UInt32.Parse(textBox_BackgroundPollRate.Text)
+            InitCfg.dwGlobalEPR = UInt32.Parse(textBox_GlobalEPR.Text)
+            InitCfg.dwTxRetrycount = UInt32.Parse(textBox_TxRetrycount.Text)
+            InitCfg.dwADREnable = UInt32.Parse(textBox_ADREnable.Text)
+            InitCfg.dwAutoScanEnable = UInt32.Parse(textBox_AutoScanEnable.Text)
+            InitCfg.dwAutoScanFixedMappingSize = UInt32.Parse(textBox_AutoScanFixedMappingSize.Text)
+        Catch ex As Exception When TypeOf ex Is FormatException Or TypeOf ex Is OverflowException
+            MessageBox.Show(ex.Message, "Error")
+            Return
+        End Try
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

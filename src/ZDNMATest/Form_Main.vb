@@ -313,8 +313,9 @@ Public Class Form_Main
             comboBox_DevIndex.SelectedIndex = 0
         End If
 
-        ' A Channels value of 0 gives no entries, since Channels - 1 is computed as Long.
-        For j As UInt32 = 0 To Channels - 1
+        ' A Channels value of 0 gives no entries, since Channels - 1 is computed as Long and j is
+        ' an Integer.
+        For j As Integer = 0 To Channels - 1
             comboBox_ChIndex.Items.Insert(j, j.ToString)
         Next
 
@@ -476,12 +477,17 @@ Public Class Form_Main
         textBox_IoData.Text = ""
         Dim tmpSize As UInt32 = 255
         Dim dwSatus As UInt32
-        dwSatus = ZDNMA_ReadSlaveIO(hChannel, _
-                                    UInt32.Parse(listBox_Slave.SelectedItem), _
-                                    UInt32.Parse(textBox_IoArea.Text), _
-                                    byteBuffer(0), _
-                                    tmpSize, _
-                                    2000)
+        Try
+            dwSatus = ZDNMA_ReadSlaveIO(hChannel, _
+                                        UInt32.Parse(listBox_Slave.SelectedItem), _
+                                        UInt32.Parse(textBox_IoArea.Text), _
+                                        byteBuffer(0), _
+                                        tmpSize, _
+                                        2000)
+        Catch ex As Exception When TypeOf ex Is FormatException Or TypeOf ex Is OverflowException
+            MessageBox.Show(ex.Message, "Error")
+            Return
+        End Try
         If dwSatus <> 0 Then
             ZDNMA_ShowError("ZDNMA_ReadSlaveIO", dwSatus)
             Return
@@ -496,12 +502,17 @@ Public Class Form_Main
 
         ' At most 255 bytes are taken from the hex text, and tmpSize is the count returned.
         tmpSize = ZDNMA_HexStringToBytes(textBox_IoData.Text, byteBuffer, 255)
-        dwSatus = ZDNMA_WriteSlaveIO(hChannel, _
-                                    UInt32.Parse(listBox_Slave.SelectedItem), _
-                                    UInt32.Parse(textBox_IoArea.Text), _
-                                    byteBuffer(0), _
-                                    tmpSize, _
-                                    2000)
+        Try
+            dwSatus = ZDNMA_WriteSlaveIO(hChannel, _
+                                        UInt32.Parse(listBox_Slave.SelectedItem), _
+                                        UInt32.Parse(textBox_IoArea.Text), _
+                                        byteBuffer(0), _
+                                        tmpSize, _
+                                        2000)
+        Catch ex As Exception When TypeOf ex Is FormatException Or TypeOf ex Is OverflowException
+            MessageBox.Show(ex.Message, "Error")
+            Return
+        End Try
         If dwSatus <> 0 Then
             ZDNMA_ShowError("ZDNMA_WriteSlaveIO", dwSatus)
             Return
@@ -519,17 +530,22 @@ Public Class Form_Main
         Dim recvLen As UInt32 = 1024
         textBox_ReceiveData.Text = ""
         ' Service and ClassId are parsed as hex and InstanceId as decimal, as the labels show.
-        ' "0E", "01" and "10" give 14, 1 and 10. Empty or non-numeric text throws.
-        dwSatus = ZDNMA_EMRequest(hChannel, _
-                                    UInt32.Parse(listBox_Slave.SelectedItem), _
-                                    UInt32.Parse(textBox_Service.Text, Globalization.NumberStyles.HexNumber), _
-                                    UInt32.Parse(textBox_ClassId.Text, Globalization.NumberStyles.HexNumber), _
-                                    UInt32.Parse(textBox_InstanceId.Text), _
-                                    sendBuffer(0), _
-                                    sendLen, _
-                                    recvBuffer(0), _
-                                    recvLen, _
-                                    2000)
+        ' "0E", "01" and "10" give 14, 1 and 10. Empty or non-numeric text shows the parse error.
+        Try
+            dwSatus = ZDNMA_EMRequest(hChannel, _
+                                        UInt32.Parse(listBox_Slave.SelectedItem), _
+                                        UInt32.Parse(textBox_Service.Text, Globalization.NumberStyles.HexNumber), _
+                                        UInt32.Parse(textBox_ClassId.Text, Globalization.NumberStyles.HexNumber), _
+                                        UInt32.Parse(textBox_InstanceId.Text), _
+                                        sendBuffer(0), _
+                                        sendLen, _
+                                        recvBuffer(0), _
+                                        recvLen, _
+                                        2000)
+        Catch ex As Exception When TypeOf ex Is FormatException Or TypeOf ex Is OverflowException
+            MessageBox.Show(ex.Message, "Error")
+            Return
+        End Try
         If dwSatus <> 0 Then
             ZDNMA_ShowError("ZDNMA_EMRequest", dwSatus)
             Return

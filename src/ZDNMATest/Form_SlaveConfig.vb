@@ -26,23 +26,28 @@ Public Class Form_SlaveConfig
 
     Private Sub button_Ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_Ok.Click
         ' Byte fields accept 0 to 255 and UInt32 fields 0 to 4294967295. Empty, signed or
-        ' out-of-range text throws here, which leaves the earlier fields changed and the dialog
-        ' open.
-        SlaveConfig.dwMacID = UInt32.Parse(textBox_MacID.Text)
-        SlaveConfig.dwVendorID = UInt32.Parse(textBox_VendorID.Text)
-        SlaveConfig.dwProductType = UInt32.Parse(textBox_ProductType.Text)
-        SlaveConfig.dwProductCode = UInt32.Parse(textBox_ProductCode.Text)
-        SlaveConfig.bScanType = Byte.Parse(textBox_ScanType.Text)
-        SlaveConfig.bPollHz = Byte.Parse(textBox_PollHz.Text)
-        SlaveConfig.bStrobeResponseLength = Byte.Parse(textBox_StrobeResponseLength.Text)
-        SlaveConfig.bStrobeCommandLength = Byte.Parse(textBox_StrobeCommandLength.Text)
-        SlaveConfig.bPollResponseLength = Byte.Parse(textBox_PollResponseLength.Text)
-        SlaveConfig.bCosCycResponseLength = Byte.Parse(textBox_CosCycResponseLength.Text)
-        SlaveConfig.bPollCommandLength = Byte.Parse(textBox_PollCommandLength.Text)
-        SlaveConfig.bCosCycCommandLength = Byte.Parse(textBox_CosCycCommandLength.Text)
-        SlaveConfig.dwEprHeartbeat = UInt32.Parse(textBox_EprHeartbeat.Text)
-        SlaveConfig.dwAckTimer = UInt32.Parse(textBox_AckTimer.Text)
-        SlaveConfig.dwInhibitTimer = UInt32.Parse(textBox_InhibitTimer.Text)
+        ' out-of-range text shows the parse error, which leaves the earlier fields changed and the
+        ' dialog open.
+        Try
+            SlaveConfig.dwMacID = UInt32.Parse(textBox_MacID.Text)
+            SlaveConfig.dwVendorID = UInt32.Parse(textBox_VendorID.Text)
+            SlaveConfig.dwProductType = UInt32.Parse(textBox_ProductType.Text)
+            SlaveConfig.dwProductCode = UInt32.Parse(textBox_ProductCode.Text)
+            SlaveConfig.bScanType = Byte.Parse(textBox_ScanType.Text)
+            SlaveConfig.bPollHz = Byte.Parse(textBox_PollHz.Text)
+            SlaveConfig.bStrobeResponseLength = Byte.Parse(textBox_StrobeResponseLength.Text)
+            SlaveConfig.bStrobeCommandLength = Byte.Parse(textBox_StrobeCommandLength.Text)
+            SlaveConfig.bPollResponseLength = Byte.Parse(textBox_PollResponseLength.Text)
+            SlaveConfig.bCosCycResponseLength = Byte.Parse(textBox_CosCycResponseLength.Text)
+            SlaveConfig.bPollCommandLength = Byte.Parse(textBox_PollCommandLength.Text)
+            SlaveConfig.bCosCycCommandLength = Byte.Parse(textBox_CosCycCommandLength.Text)
+            SlaveConfig.dwEprHeartbeat = UInt32.Parse(textBox_EprHeartbeat.Text)
+            SlaveConfig.dwAckTimer = UInt32.Parse(textBox_AckTimer.Text)
+            SlaveConfig.dwInhibitTimer = UInt32.Parse(textBox_InhibitTimer.Text)
+        Catch ex As Exception When TypeOf ex Is FormatException Or TypeOf ex Is OverflowException
+            MessageBox.Show(ex.Message, "Error")
+            Return
+        End Try
         ' DialogResult is set only after every field has parsed, so a caller that waits for OK
         ' never gets a half-filled config.
         Me.DialogResult = Windows.Forms.DialogResult.OK
