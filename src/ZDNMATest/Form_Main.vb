@@ -246,8 +246,8 @@ Public Class Form_Main
                 ' is read from section [CardA]. Both lookups default to 1.
                 name.Replace("=", vbNullChar)
 
-                devType = Form_Main.GetPrivateProfileIntA("DevType", name.ToString, 1, ".\\ZDNMATest_cfg.ini")
-                Channels = Form_Main.GetPrivateProfileIntA(name.ToString, "Channels", 1, ".\\ZDNMATest_cfg.ini")
+                devType = GetPrivateProfileIntA("DevType", name.ToString, 1, ".\\ZDNMATest_cfg.ini")
+                Channels = GetPrivateProfileIntA(name.ToString, "Channels", 1, ".\\ZDNMATest_cfg.ini")
                 Dim item As New ComboBoxItem_DevType(name.ToString, devType, Channels)
                 comboBox_DevType.Items.Add(item)
             End If
