@@ -476,9 +476,9 @@ Public Class Form_Main
         Dim byteBuffer(255) As Byte
         textBox_IoData.Text = ""
         Dim tmpSize As UInt32 = 255
-        Dim dwSatus As UInt32
+        Dim dwStatus As UInt32
         Try
-            dwSatus = ZDNMA_ReadSlaveIO(hChannel, _
+            dwStatus = ZDNMA_ReadSlaveIO(hChannel, _
                                         UInt32.Parse(listBox_Slave.SelectedItem), _
                                         UInt32.Parse(textBox_IoArea.Text), _
                                         byteBuffer(0), _
@@ -488,8 +488,8 @@ Public Class Form_Main
             MessageBox.Show(ex.Message, "Error")
             Return
         End Try
-        If dwSatus <> 0 Then
-            ZDNMA_ShowError("ZDNMA_ReadSlaveIO", dwSatus)
+        If dwStatus <> 0 Then
+            ZDNMA_ShowError("ZDNMA_ReadSlaveIO", dwStatus)
             Return
         End If
         textBox_IoData.Text = ZDNMA_BytesToHexString(byteBuffer, tmpSize)
@@ -498,12 +498,12 @@ Public Class Form_Main
     Private Sub button_WriteSlaveIo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_WriteSlaveIo.Click
         Dim byteBuffer(255) As Byte
         Dim tmpSize As UInt32
-        Dim dwSatus As UInt32
+        Dim dwStatus As UInt32
 
         ' At most 255 bytes are taken from the hex text, and tmpSize is the count returned.
         tmpSize = ZDNMA_HexStringToBytes(textBox_IoData.Text, byteBuffer, 255)
         Try
-            dwSatus = ZDNMA_WriteSlaveIO(hChannel, _
+            dwStatus = ZDNMA_WriteSlaveIO(hChannel, _
                                         UInt32.Parse(listBox_Slave.SelectedItem), _
                                         UInt32.Parse(textBox_IoArea.Text), _
                                         byteBuffer(0), _
@@ -513,14 +513,14 @@ Public Class Form_Main
             MessageBox.Show(ex.Message, "Error")
             Return
         End Try
-        If dwSatus <> 0 Then
-            ZDNMA_ShowError("ZDNMA_WriteSlaveIO", dwSatus)
+        If dwStatus <> 0 Then
+            ZDNMA_ShowError("ZDNMA_WriteSlaveIO", dwStatus)
             Return
         End If
     End Sub
 
     Private Sub button_EmRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_EmRequest.Click
-        Dim dwSatus As UInt32
+        Dim dwStatus As UInt32
         Dim sendBuffer(1024) As Byte
         Dim recvBuffer(1024) As Byte
         ' The arrays hold 1025 bytes each, and 1024 is the capacity given for both send and
@@ -532,7 +532,7 @@ Public Class Form_Main
         ' Service and ClassId are parsed as hex and InstanceId as decimal, as the labels show.
         ' "0E", "01" and "10" give 14, 1 and 10. Empty or non-numeric text shows the parse error.
         Try
-            dwSatus = ZDNMA_EMRequest(hChannel, _
+            dwStatus = ZDNMA_EMRequest(hChannel, _
                                         UInt32.Parse(listBox_Slave.SelectedItem), _
                                         UInt32.Parse(textBox_Service.Text, Globalization.NumberStyles.HexNumber), _
                                         UInt32.Parse(textBox_ClassId.Text, Globalization.NumberStyles.HexNumber), _
@@ -546,8 +546,8 @@ Public Class Form_Main
             MessageBox.Show(ex.Message, "Error")
             Return
         End Try
-        If dwSatus <> 0 Then
-            ZDNMA_ShowError("ZDNMA_EMRequest", dwSatus)
+        If dwStatus <> 0 Then
+            ZDNMA_ShowError("ZDNMA_EMRequest", dwStatus)
             Return
         End If
         textBox_ReceiveData.Text = ZDNMA_BytesToHexString(recvBuffer, recvLen)
