@@ -349,9 +349,7 @@ Public Class Form_Main
         If initDialog.ShowDialog() = DialogResult.Cancel Then
             Return
         End If
-        Dim cfgData As Object = initDialog.GetInitCfg()
-        ' A dialog that returns no data leaves cfg at its default field values.
-        Dim cfg As ZDNMA_INITCFG = If(cfgData Is Nothing, New ZDNMA_INITCFG, CType(cfgData, ZDNMA_INITCFG))
+        Dim cfg As ZDNMA_INITCFG = initDialog.GetInitCfg()
         Dim hChannel As UInt32
         Dim dwRet As UInt32
         ' The local hChannel receives the new handle and hides the hChannel property in this
@@ -384,8 +382,7 @@ Public Class Form_Main
         If cfgDialog.ShowDialog() = DialogResult.Cancel Then
             Return
         End If
-        Dim cfgData As Object = cfgDialog.GetSlaveConfig()
-        Dim cfg As ZDNMA_SLAVECONFIG = If(cfgData Is Nothing, New ZDNMA_SLAVECONFIG, CType(cfgData, ZDNMA_SLAVECONFIG))
+        Dim cfg As ZDNMA_SLAVECONFIG = cfgDialog.GetSlaveConfig()
         Dim dwRet As UInt32
         dwRet = ZDNMA_AddSlave(hChannel, cfg)
         If dwRet <> 0 Then
