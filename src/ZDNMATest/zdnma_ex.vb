@@ -210,7 +210,7 @@ Public Module zdnma_ex
 
             ' Both characters are tested first because HexNumber also accepts surrounding
             ' whitespace, so " 5" would otherwise parse. After this test Byte.Parse cannot fail.
-            If ((s((i * 3)) >= "0" And s((i * 3)) <= "9") Or (s((i * 3)) >= "a" And s((i * 3)) <= "f") Or (s((i * 3)) >= "A" And s((i * 3)) <= "F")) And ((s((i * 3) + 1) >= "0" And s((i * 3) + 1) <= "9") Or (s((i * 3) + 1) >= "a" And s((i * 3) + 1) <= "f") Or (s((i * 3) + 1) >= "A" And s((i * 3) + 1) <= "F")) Then
+            If ((s(i * 3) >= "0" And s(i * 3) <= "9") Or (s(i * 3) >= "a" And s(i * 3) <= "f") Or (s(i * 3) >= "A" And s(i * 3) <= "F")) And ((s(i * 3 + 1) >= "0" And s(i * 3 + 1) <= "9") Or (s(i * 3 + 1) >= "a" And s(i * 3 + 1) <= "f") Or (s(i * 3 + 1) >= "A" And s(i * 3 + 1) <= "F")) Then
                 byteStr = s.Substring(i * 3, 2)
 
                 buffer(i) = Byte.Parse(byteStr, System.Globalization.NumberStyles.HexNumber)
@@ -223,7 +223,7 @@ Public Module zdnma_ex
 
         End While
 
-        Return CUInt(i)
+        Return i
 
     End Function
 
@@ -240,7 +240,7 @@ Public Module zdnma_ex
 
         i = 0
         While i < length
-            s = s + buffer(CInt(i)).ToString("x2") + " "
+            s = s + buffer(i).ToString("x2") + " "
             i += 1
         End While
 
